@@ -1,0 +1,4 @@
+Namespace Cylaza.Sysatro.CAS.Core
+    Public Class HouseKeepingBLL
+    End Class
+End Namespace
