@@ -5,7 +5,7 @@ set -euo pipefail
 cd "$(dirname "$0")"
 PORT=${PORT:-8089} FCGI_PORT=${FCGI_PORT:-9089} RUN=$PWD/.run SITE=$PWD/site
 missing=$(for p in mono-complete mono-fastcgi-server4 nginx-light mariadb-server llvm curl; do
-    dpkg -s $p >/dev/null 2>&1 || echo $p; done)
+    dpkg-query -W -f '${Status}' $p 2>/dev/null | grep -q "ok installed" || echo $p; done)
 if [ -n "$missing" ]; then
     apt-get update -q && DEBIAN_FRONTEND=noninteractive apt-get install -y -q $missing
 fi
