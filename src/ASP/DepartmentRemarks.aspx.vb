@@ -222,9 +222,7 @@ Public Class pf_departmentremarks_aspx
     End Function
 
     Public Sub __DataBinding__control18(ByVal sender As Object, ByVal e As EventArgs)
-        Dim container As IDataItemContainer
         Dim target As TextBox = CType(sender, TextBox)
-        container = CType(target.BindingContainer, IDataItemContainer)
         ' The box is shown unless the row's "status" compares equal to False. IIf yields the
         ' string "True" or "False", which CBool turns back into the Boolean for Visible.
         target.Visible = CBool(IIf(Me.Eval("status") = False, "False", "True"))
@@ -245,9 +243,7 @@ Public Class pf_departmentremarks_aspx
     End Function
 
     Public Sub __DataBinding__control19(ByVal sender As Object, ByVal e As EventArgs)
-        Dim container As IDataItemContainer
         Dim target As HiddenField = CType(sender, HiddenField)
-        container = CType(target.BindingContainer, IDataItemContainer)
         If Me.Page.GetDataItem() IsNot Nothing Then
             ' The status is copied into a hidden field so that it comes back on postback and is
             ' returned under "status" when the template's values are extracted.
@@ -311,9 +307,7 @@ Public Class pf_departmentremarks_aspx
     End Function
 
     Public Sub __DataBindingbtnSave(ByVal sender As Object, ByVal e As EventArgs)
-        Dim container As Control
         Dim target As Button = CType(sender, Button)
-        container = target.BindingContainer
         ' Same visibility rule as the remarks box, so a row's save button and remarks box are
         ' either both shown or both hidden.
         target.Visible = CBool(IIf(Me.Eval("status") = False, "False", "True"))
